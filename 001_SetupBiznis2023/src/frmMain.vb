@@ -269,7 +269,7 @@ Public Class frmMain
         ' the first one found is copied, and on reinstall the files already installed are kept.
         For Each filePath As String In Directory.GetFiles(sourcePath, "*.*", SearchOption.AllDirectories)
             Dim fileInfo As New FileInfo(filePath)
-            Dim destinationFilePath As String = Path.Combine(destinationPath, fileInfo.Name)
+            Dim destinationFilePath As String = Path.GetFullPath(Path.Combine(destinationPath, fileInfo.Name))
 
             If File.Exists(destinationFilePath) Then
             Else
@@ -287,6 +287,7 @@ Public Class frmMain
 
     Private Sub ApplyFolderSecurity(FolderPath As String, allowEveryone As Boolean)
 
+        If Environment.OSVersion.Platform <> PlatformID.Win32NT Then Exit Sub ' Mono has no Windows ACLs.
         Dim CurrentUser As String = WindowsIdentity.GetCurrent().Name
         Dim dInfo As IO.DirectoryInfo = New IO.DirectoryInfo(FolderPath)
         ' The ACL starts empty, so after SetAccessControl the folder holds only the rules added
@@ -329,7 +330,7 @@ Public Class frmMain
 
         If CheckBox5.Checked = True Then
             Me.Cursor = Cursors.WaitCursor
-            Dim startInfo As New ProcessStartInfo(TextBox1.Text + "\Biznis11.exe")
+            Dim startInfo As New ProcessStartInfo(Path.GetFullPath(TextBox1.Text + "\Biznis11.exe"))
             startInfo.WindowStyle = ProcessWindowStyle.Hidden
             Process.Start(startInfo)
             Me.Cursor = Cursors.Default

@@ -29,8 +29,8 @@ Public Class frmMain
         End If
 
         'Ovo je adresa datoteke koju zelimo da skinemo koja je postavljena na cloud
-        Dim urlExe As String = "https://downloads.example/robno2023/materijal/robno_materijal.exe"
-        Dim urlPdb As String = "https://downloads.example/robno2023/materijal/robno_materijal.pdb"
+        Dim urlExe As String = My.Settings.UpdateUrl + "robno_materijal.exe"
+        Dim urlPdb As String = My.Settings.UpdateUrl + "robno_materijal.pdb"
         Using webC As New System.Net.WebClient
             webC.DownloadFile(urlExe, downloads + "\prodajaupdate\robno_materijal.exe")
             ProgressBar1.Value = 25
@@ -80,4 +80,16 @@ Public Class frmMain
             Application.Exit()
         End If
     End Sub
+
+    'Verzija koju server objavljuje u verzija.txt pored robno_materijal.exe
+    Friend Function VersionWeb() As Version
+        Using webC As New System.Net.WebClient
+            Return New Version(webC.DownloadString(My.Settings.UpdateUrl + "verzija.txt").Trim())
+        End Using
+    End Function
+
+    'Verzija datoteke robno_materijal.exe u Current Directory
+    Friend Function VersionLocal() As Version
+        Return New Version(FileVersionInfo.GetVersionInfo(CurDir() + "\robno_materijal.exe").FileVersion)
+    End Function
 End Class
