@@ -26,6 +26,7 @@ port=$(python3 -c 'import socket; s=socket.socket(); s.bind(("127.0.0.1", 0)); p
 python3 -m http.server --bind 127.0.0.1 --directory "$run/server" $port >/dev/null 2>&1 &
 server=$!
 trap 'kill $server' EXIT
+sleep 1 # the server is listening by then
 sed -i "s#https://downloads.example/robno2023/materijal/#http://127.0.0.1:$port/robno2023/materijal/#" "$run/app/UpdateMeterijal.exe.config"
 export USERPROFILE="$run/home" MONO_IOMAP=all
 cd "$run/app"
@@ -36,5 +37,4 @@ if [ -n "$running" ]; then
     "$run/robno_materijal" robno_materijal.exe &
     sleep 2
 fi
-sleep 1
 mono UpdateMeterijal.exe
