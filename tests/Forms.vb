@@ -60,9 +60,12 @@ Friend Module Forms
         End Using
     End Sub
 
-    ''' <summary>The processes whose command line names the file, as Mono starts a .NET exe.</summary>
+    ''' <summary>
+    ''' The processes whose command line names the file, as Mono starts a .NET exe, with either
+    ''' separator.
+    ''' </summary>
     Public Function Running(file As String) As List(Of Process)
-        Return Process.GetProcesses().Where(Function(p) CommandLine(p).Contains(file)).ToList()
+        Return Process.GetProcesses().Where(Function(p) CommandLine(p).Replace("\", "/").Contains(file.Replace("\", "/"))).ToList()
     End Function
 
     Private Function CommandLine(p As Process) As String

@@ -1,10 +1,13 @@
 Imports System.Net
+Imports System.Reflection
 Imports System.Threading
+Imports Microsoft.VisualBasic.ApplicationServices
 Imports UpdateMeterijal
 
 ''' <summary>
-''' Jobs U1 and U2 through frmMain, in a run folder that holds the stand-in robno_materijal.exe
-''' 1.0.0.10, against an HTTP listener on 127.0.0.1 that serves the update folder.
+''' Jobs U1 and U2 through frmMain, in a run folder that holds the updater and the stand-in
+''' robno_materijal.exe 1.0.0.10, against an HTTP listener on 127.0.0.1 that serves the update
+''' folder.
 ''' </summary>
 Public Class UpdateTests
     Implements IDisposable
@@ -18,6 +21,12 @@ Public Class UpdateTests
         Directory.CreateDirectory(Path.Combine(folder, "home"))
         File.WriteAllBytes(Path.Combine(folder, "robno_materijal.exe"), standIn)
         Directory.SetCurrentDirectory(folder)
+        ' The updater works in the folder it lies in: here its copy in the run folder. Mono's runtime
+        ' keeps My.Application.Info in this field.
+        Dim updater As String = Path.Combine(folder, "UpdateMeterijal.exe")
+        File.Copy(GetType(frmMain).Assembly.Location, updater)
+        Dim info As FieldInfo = GetType(ApplicationBase).GetField("m_AssemblyInfo", BindingFlags.NonPublic Or BindingFlags.Instance)
+        info.SetValue(Global.UpdateMeterijal.My.MyProject.Application, New AssemblyInfo(Assembly.LoadFile(updater)))
         Environment.SetEnvironmentVariable("USERPROFILE", Path.Combine(folder, "home"))
 
         ' The newer exe differs from the local one by a byte after its end, and still runs.
@@ -103,6 +112,17 @@ Public Class UpdateTests
             Assert.Equal(served(name), File.ReadAllBytes(Path.Combine(folder, "home/Downloads/prodajaupdate", name)))
             Assert.Equal(served(name), File.ReadAllBytes(Path.Combine(folder, name)))
         Next
+        Assert.True(PumpUntil(Function() Running(folder & "\robno_materijal.exe").Any(), 10))
+    End Sub
+
+    <Fact>
+    Public Sub U2_StartedFromAnotherFolderUpdatesAndStartsTheProgramInItsOwnFolder()
+        Publish("1.0.0.11")
+        Directory.SetCurrentDirectory(Path.Combine(folder, "home"))
+
+        RunUpdater()
+
+        Assert.Equal(served("robno_materijal.exe"), File.ReadAllBytes(Path.Combine(folder, "robno_materijal.exe")))
         Assert.True(PumpUntil(Function() Running(folder & "\robno_materijal.exe").Any(), 10))
     End Sub
 

@@ -290,9 +290,9 @@ Public Class frmMain
         If Environment.OSVersion.Platform <> PlatformID.Win32NT Then Exit Sub ' Mono has no Windows ACLs.
         Dim CurrentUser As String = WindowsIdentity.GetCurrent().Name
         Dim dInfo As IO.DirectoryInfo = New IO.DirectoryInfo(FolderPath)
-        ' The ACL starts empty, so after SetAccessControl the folder holds only the rules added
-        ' here. Protection blocks rules inherited from the parent folder.
-        Dim dSecurity As DirectorySecurity = New DirectorySecurity()
+        ' The ACL starts from the folder's own, so other users and the system accounts keep their
+        ' access. Protection keeps the inherited rules as the folder's own.
+        Dim dSecurity As DirectorySecurity = dInfo.GetAccessControl()
         ' The inherit flags give Modify on every subfolder and file created later, which is why
         ' this runs before the copy.
         dSecurity.AddAccessRule(New FileSystemAccessRule(CurrentUser, FileSystemRights.Modify, InheritanceFlags.ContainerInherit Or InheritanceFlags.ObjectInherit, PropagationFlags.None, AccessControlType.Allow))
@@ -331,7 +331,7 @@ Public Class frmMain
         If CheckBox5.Checked = True Then
             Me.Cursor = Cursors.WaitCursor
             Dim startInfo As New ProcessStartInfo(Path.GetFullPath(TextBox1.Text + "\Biznis11.exe"))
-            startInfo.WindowStyle = ProcessWindowStyle.Hidden
+            startInfo.WindowStyle = ProcessWindowStyle.Normal
             Process.Start(startInfo)
             Me.Cursor = Cursors.Default
         End If

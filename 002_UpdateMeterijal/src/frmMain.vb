@@ -39,21 +39,21 @@ Public Class frmMain
             ProgressBar1.Value = 50
         End Using
         'pozvali smo PDB datoteku da sluzi kao pomoc pri debagiranju
-        'Kopiramo novu verziju EXE filea u Current Directory, overwrite bez obzira da li file postoji ili ne postoji
+        'Kopiramo novu verziju EXE filea u folder programa, overwrite bez obzira da li file postoji ili ne postoji
         If System.IO.File.Exists(downloads + "\prodajaupdate\robno_materijal.exe") Then
             System.IO.File.Copy(downloads + "\prodajaupdate\robno_materijal.exe",
-                                          CurDir() + "\robno_materijal.exe", True)
+                                          My.Application.Info.DirectoryPath + "\robno_materijal.exe", True)
         End If
 
         ProgressBar1.Value = 75
-        'Kopiramo novu verziju PDB filea u Current Directory, overwrite bez obzira da li file postoji ili ne postoji
+        'Kopiramo novu verziju PDB filea u folder programa, overwrite bez obzira da li file postoji ili ne postoji
         If System.IO.File.Exists(downloads + "\prodajaupdate\robno_materijal.pdb") Then
 
             System.IO.File.Copy(downloads + "\prodajaupdate\robno_materijal.pdb",
-                                          CurDir() + "\robno_materijal.pdb", True)
+                                          My.Application.Info.DirectoryPath + "\robno_materijal.pdb", True)
         End If
         ProgressBar1.Value = 100
-        Dim cestn As String = System.IO.Path.Combine(My.Application.Info.DirectoryPath, CurDir() + "\robno_materijal.exe")
+        Dim cestn As String = System.IO.Path.Combine(My.Application.Info.DirectoryPath, "robno_materijal.exe")
         Process.Start(cestn)
 
         Application.Exit()
@@ -72,7 +72,7 @@ Public Class frmMain
             Dim procesi() As Process
             procesi = Process.GetProcessesByName("robno_materijal")
             If procesi.Length = 0 Then
-                Dim cestn As String = System.IO.Path.Combine(My.Application.Info.DirectoryPath, CurDir() + "\robno_materijal.exe")
+                Dim cestn As String = System.IO.Path.Combine(My.Application.Info.DirectoryPath, "robno_materijal.exe")
                 Process.Start(cestn)
             End If
 
@@ -88,8 +88,8 @@ Public Class frmMain
         End Using
     End Function
 
-    'Verzija datoteke robno_materijal.exe u Current Directory
+    'Verzija datoteke robno_materijal.exe u folderu programa
     Friend Function VersionLocal() As Version
-        Return New Version(FileVersionInfo.GetVersionInfo(CurDir() + "\robno_materijal.exe").FileVersion)
+        Return New Version(FileVersionInfo.GetVersionInfo(My.Application.Info.DirectoryPath + "\robno_materijal.exe").FileVersion)
     End Function
 End Class
