@@ -53,8 +53,7 @@ Public Class frmMain
                                           My.Application.Info.DirectoryPath + "\robno_materijal.pdb", True)
         End If
         ProgressBar1.Value = 100
-        Dim cestn As String = System.IO.Path.Combine(My.Application.Info.DirectoryPath, "robno_materijal.exe")
-        Process.Start(cestn)
+        Process.Start(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "robno_materijal.exe"))
 
         Application.Exit()
     End Sub
@@ -72,8 +71,7 @@ Public Class frmMain
             Dim procesi() As Process
             procesi = Process.GetProcessesByName("robno_materijal")
             If procesi.Length = 0 Then
-                Dim cestn As String = System.IO.Path.Combine(My.Application.Info.DirectoryPath, "robno_materijal.exe")
-                Process.Start(cestn)
+                Process.Start(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "robno_materijal.exe"))
             End If
 
 
