@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.IO.DirectoryInfo
 Imports System.Security
 Imports System.Security.Principal
 Imports System.Security.AccessControl
@@ -80,7 +79,7 @@ Public Class frmMain
         InstallDir = TextBox1.Text
         If Not Directory.Exists("C:\Program Files\Mitero") Then Directory.CreateDirectory("C:\Program Files\Mitero")
         If Not Directory.Exists(InstallDir) Then Directory.CreateDirectory(InstallDir)
-        SetSecuriti(InstallDir)
+        SetSecurity(InstallDir)
         If Not Directory.Exists(InstallDir + "\dlls") Then Directory.CreateDirectory(InstallDir + "\dlls")
         If Not Directory.Exists("C:\Temp") Then Directory.CreateDirectory("C:\Temp")
         ApplyFolderSecurity("C:\Temp", True)
@@ -279,7 +278,7 @@ Public Class frmMain
 
     End Sub
 
-    Private Sub SetSecuriti(FolderPath As String)
+    Private Sub SetSecurity(FolderPath As String)
 
         ApplyFolderSecurity(FolderPath, False)
 
