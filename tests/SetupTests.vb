@@ -1,7 +1,7 @@
 Imports SetupBiznis2023
 
 ''' <summary>
-''' Jobs S1 to S8 through frmMain. Each test lays out a setup folder as the distribution has it and
+''' The setup's jobs through frmMain. Each test lays out a setup folder as the distribution has it and
 ''' works in it; under Mono "C:\..." is a path under that folder, whose C:/ tree stands in for drive C:.
 ''' </summary>
 Public Class SetupTests
@@ -67,7 +67,7 @@ Public Class SetupTests
     End Function
 
     <Fact>
-    Public Sub S1_LicenceMustBeAcceptedAndOdustaniEndsTheSetup()
+    Public Sub LicenceMustBeAcceptedAndOdustaniEndsTheSetup()
         Assert.Contains("Licencni ugovor za krajnjeg korisnika", form.RichTextBox1.Text)
         Assert.False(form.Button1.Enabled)
         form.CheckBox1.Checked = True
@@ -80,7 +80,7 @@ Public Class SetupTests
     End Sub
 
     <Fact>
-    Public Sub S2_DaljeShowsTheInstallFolder()
+    Public Sub DaljeShowsTheInstallFolder()
         form.CheckBox1.Checked = True
         form.Button1.PerformClick()
 
@@ -90,7 +90,7 @@ Public Class SetupTests
     End Sub
 
     <Fact>
-    Public Sub S3_DaljeShowsModulesAndCompanyData()
+    Public Sub DaljeShowsModulesAndCompanyData()
         ToCompanyData()
 
         Assert.False(form.Panel1.Visible)
@@ -99,7 +99,7 @@ Public Class SetupTests
     End Sub
 
     <Fact>
-    Public Sub S4_AllModulesTicksAndClearsEveryModule()
+    Public Sub AllModulesTicksAndClearsEveryModule()
         ToCompanyData()
         Dim modules = form.Panel3.Controls.OfType(Of CheckBox)()
 
@@ -110,7 +110,7 @@ Public Class SetupTests
     End Sub
 
     <Fact>
-    Public Sub S5_EachCountryReplacesTheTaxRates()
+    Public Sub EachCountryReplacesTheTaxRates()
         ToCompanyData()
         Dim expected = {({"A", "E", "K"}, "17,00"), ({"1", "2", "3"}, "21,00"), ({"1", "2", "3", "4"}, "25,00"),
                         ({"1", "2", "3", "4"}, "22,00"), ({"1", "2", "3", "4"}, "22,00"), ({"1", "2", "3", "4"}, "20,00")}
@@ -124,7 +124,7 @@ Public Class SetupTests
     End Sub
 
     <Fact>
-    Public Sub S6_AnEmptyFieldGetsTheMessageAndNothingIsInstalled()
+    Public Sub AnEmptyFieldGetsTheMessageAndNothingIsInstalled()
         ToCompanyData()
         FillCompanyData(0)
         form.TextBox3.Text = ""
@@ -146,7 +146,7 @@ Public Class SetupTests
     End Sub
 
     <Fact>
-    Public Sub S7_InstallCopiesThePayloadAndWritesTheCompanyData()
+    Public Sub InstallCopiesThePayloadAndWritesTheCompanyData()
         File.WriteAllText(Path.Combine(installDir, "podaci.txt"), "stari podaci")
         ToCompanyData()
         FillCompanyData(1)
@@ -174,7 +174,7 @@ Public Class SetupTests
     End Sub
 
     <Fact>
-    Public Sub S7_VrstaUgostiteljstvoSetsItsFlagOnly()
+    Public Sub VrstaUgostiteljstvoSetsItsFlagOnly()
         ToCompanyData()
         FillCompanyData(2)
         Using New MsgBoxes()
@@ -185,7 +185,7 @@ Public Class SetupTests
     End Sub
 
     <Fact>
-    Public Sub S8_TheInstalledProgramStartsAfterTheMessageAndTheSetupEnds()
+    Public Sub TheInstalledProgramStartsAfterTheMessageAndTheSetupEnds()
         ToCompanyData()
         FillCompanyData(0)
         Using New MsgBoxes()

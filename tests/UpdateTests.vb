@@ -5,7 +5,7 @@ Imports Microsoft.VisualBasic.ApplicationServices
 Imports UpdateMeterijal
 
 ''' <summary>
-''' Jobs U1 and U2 through frmMain, in a run folder that holds the updater and the stand-in
+''' The updater's jobs through frmMain, in a run folder that holds the updater and the stand-in
 ''' robno_materijal.exe 1.0.0.10, against an HTTP listener on 127.0.0.1 that serves the update
 ''' folder.
 ''' </summary>
@@ -88,7 +88,7 @@ Public Class UpdateTests
     End Sub
 
     <Fact>
-    Public Sub U1_UpToDateStartsTheProgramAndEnds()
+    Public Sub UpToDateStartsTheProgramAndEnds()
         Publish("1.0.0.10")
 
         RunUpdater()
@@ -98,7 +98,7 @@ Public Class UpdateTests
     End Sub
 
     <Fact>
-    Public Sub U2_NewerVersionEndsTheRunningProgramOnYesThenDownloadsCopiesAndStarts()
+    Public Sub NewerVersionEndsTheRunningProgramOnYesThenDownloadsCopiesAndStarts()
         Publish("1.0.0.11")
         Dim old As Process = StartOldProgram()
 
@@ -116,7 +116,7 @@ Public Class UpdateTests
     End Sub
 
     <Fact>
-    Public Sub U2_StartedFromAnotherFolderUpdatesAndStartsTheProgramInItsOwnFolder()
+    Public Sub StartedFromAnotherFolderUpdatesAndStartsTheProgramInItsOwnFolder()
         Publish("1.0.0.11")
         Directory.SetCurrentDirectory(Path.Combine(folder, "home"))
 
@@ -127,7 +127,7 @@ Public Class UpdateTests
     End Sub
 
     <Fact>
-    Public Sub U2_NoLeavesTheRunningProgramAndChangesNothing()
+    Public Sub NoLeavesTheRunningProgramAndChangesNothing()
         Publish("1.0.0.11")
         Dim old As Process = StartOldProgram()
 
